@@ -189,9 +189,10 @@ Public Class RTF_CLS
     End Sub
 
 
-    Public Sub Print()
+    Public Sub Print(ByVal Printername As String)
         Try
             Dim pd As New System.Drawing.Printing.PrintDocument
+            pd.PrinterSettings.PrinterName = Printername
             AddHandler pd.BeginPrint, New System.Drawing.Printing.PrintEventHandler(AddressOf printDoc_BeginPrint)
             AddHandler pd.PrintPage, New System.Drawing.Printing.PrintPageEventHandler(AddressOf printDoc_PrintPage)
             AddHandler pd.EndPrint, New System.Drawing.Printing.PrintEventHandler(AddressOf printDoc_EndPrint)

@@ -419,9 +419,8 @@ Public Class XML_2010
                     xmlDoc.Load(mFilename)
                 Catch ex As Exception
                     ' A file that fails to load is deleted by Reset, which calls Open again to
-                    ' build a new one.
+                    ' build a new one; that one stays as it is, so Loaded stays True.
                     Reset()
-                    Loaded = False
                 End Try
             Else
                 ' With no file on disk Reset only sets xmlDoc to Nothing, so the document has to
