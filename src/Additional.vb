@@ -184,12 +184,17 @@ Public Class RTF_CLS
 
             ppvw.Document = pd
             ppvw.ShowDialog()
+            ppvw.Dispose()
+            pd.Dispose()
         Catch
         End Try
     End Sub
 
 
-    Public Sub Print(ByVal Printername As String)
+    ''' <summary>
+    ''' Returns False when printing fails.
+    ''' </summary>
+    Public Function Print(ByVal Printername As String) As Boolean
         Try
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = Printername
@@ -198,9 +203,10 @@ Public Class RTF_CLS
             AddHandler pd.EndPrint, New System.Drawing.Printing.PrintEventHandler(AddressOf printDoc_EndPrint)
 
             pd.Print()
+            Print = True
         Catch
         End Try
-    End Sub
+    End Function
 
     Private Sub printDoc_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
         Try
@@ -278,6 +284,10 @@ Public Class RTF_CLS
             ' will be the size of the control, not the electronic page)
             mRTF.WordWrap = False
 
+            ' Optional... Set before the target device, since changing the scroll bars recreates
+            ' the control's handle and drops the target device.
+            mRTF.ScrollBars = RichTextBoxScrollBars.ForcedBoth
+
             ' Get the width of the printer paper (electronic page) by
             ' creating a printer DC and returning it
             mPrint_DC = CreateDC(pd.PrinterSettings.PrinterName, pd.PrinterSettings.PrinterName, 0, 0)
@@ -296,8 +306,6 @@ Public Class RTF_CLS
 
             ' Now the rich text box will word wrap at the same point it will
             ' print at.
-            ' Optional...
-            mRTF.ScrollBars = RichTextBoxScrollBars.ForcedBoth
         Catch
         End Try
     End Sub

@@ -46,15 +46,15 @@ Module Main_bas
     End Function
 
     ''' <summary>
-    ''' Prints the page on every chosen printer that is due and records today as its LastPrintDate.
+    ''' Prints the page on every chosen printer that is due and, once printed, records today as its
+    ''' LastPrintDate.
     ''' </summary>
     Private Sub Print_Due()
         Try
             For Each Printername As String In Settings.Selected_Printers
                 If Is_Due(Settings.LastPrintDate(Printername), Settings.Intervall, Date.Today) Then
                     If Page Is Nothing Then Page = Create_Page()
-                    Page.Print(Printername)
-                    Settings.LastPrintDate(Printername) = Format(Date.Today, "yyyy-MM-dd")
+                    If Page.Print(Printername) Then Settings.LastPrintDate(Printername) = Format(Date.Today, "yyyy-MM-dd")
                 End If
             Next
         Catch ex As Exception

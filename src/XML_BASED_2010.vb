@@ -96,19 +96,21 @@ Public Class XML_2010
     End Function
 #End Region
 
-    Public Sub Flush()
+    Public Function Flush() As Boolean
         '//flushes the in memory changes to the file on disk.
         Try
-            ' Save errors are swallowed and the changes remain only in memory.
+            ' False is returned when nothing is open or the save fails; the changes then remain
+            ' only in memory.
             If (xmlDoc IsNot Nothing) Then
                 xmlDoc.PreserveWhitespace = False '//fix up the pretty print whitespace.
                 xmlDoc.Save(mFilename)
+                Flush = True
             End If
         Catch ex As Exception
 
         End Try
-    End Sub
-    Public Sub Close()
+    End Function
+    Public Function Close() As Boolean
         '//normally called when the form is unloaded.
         Try
             If (xmlDoc IsNot Nothing) Then
@@ -116,11 +118,12 @@ Public Class XML_2010
                 xmlDoc.Save(mFilename)
                 ' After this, Read returns "" and Write returns False until Open is called again.
                 xmlDoc = Nothing
+                Close = True
             End If
         Catch ex As Exception
 
         End Try
-    End Sub
+    End Function
     Public Function Read(ByVal Section As String, ByVal KEY As String) As String
         Dim rNode As XmlNode            ' Root node
         Dim SectNode As XmlNode         ' Parent node to write under
@@ -338,8 +341,7 @@ Public Class XML_2010
                     If First_Node.HasChildNodes Then
                         ' A node matches only when it sits under Parent_Node and its first child,
                         ' the name text, equals Value. With Value "" the first child under
-                        ' Parent_Node that has content matches. An element with no children never
-                        ' matches, so a new one is appended instead.
+                        ' Parent_Node matches, with or without content.
                         If ((First_Node.ParentNode Is Parent_Node) AndAlso (First_Node.FirstChild.Value = Value)) Or ((First_Node.ParentNode Is Parent_Node) AndAlso ("" = Value)) Then
                             Exit Do
                         Else
@@ -348,6 +350,7 @@ Public Class XML_2010
                             First_Node = Nothing
                         End If
                     Else
+                        If (First_Node.ParentNode Is Parent_Node) AndAlso ("" = Value) Then Exit Do
                         First_Node = Nothing
                     End If
                 End If
@@ -443,11 +446,11 @@ Public Class XML_2010
                 c = xmlDoc.CreateComment("File: " & """" & mFilename & """")
                 xmlDoc.AppendChild(c)
             Else
-                ' A loaded file without an XML root gets one appended.
+                ' A loaded file whose root is not XML gets an XML root in its place.
                 Root_Node = xmlDoc.SelectSingleNode("XML")
                 If (Root_Node Is Nothing) Then
                     Root_Node = xmlDoc.CreateElement("XML")
-                    xmlDoc.AppendChild(Root_Node)
+                    xmlDoc.ReplaceChild(Root_Node, xmlDoc.DocumentElement)
                     c = xmlDoc.CreateComment("File: " & """" & mFilename & """")
                     xmlDoc.AppendChild(c)
                 End If
