@@ -13,9 +13,9 @@ Public Class RTF_CLS
     Private mRTF As System.Windows.Forms.RichTextBox
     Private m_nFirstCharOnPage As Integer
 
-    Private Declare Function GetDeviceCaps Lib "gdi32" Alias "GetDeviceCaps" (ByVal hDC As Int32, ByVal nlndex As Int32) As Int32
-    Private Declare Function SendMessage Lib "USER32" Alias "SendMessageA" (ByVal hWnd As Int32, ByVal msg As Int32, ByVal wp As Int32, ByVal Ip As Int32) As Int32
-    Private Declare Function CreateDC Lib "gdi32" Alias "CreateDCA" (ByVal IpDriverName As String, ByVal IpDeviceName As String, ByVal IpOutput As Int32, ByVal IpInitData As Int32) As Int32
+    Private Declare Function GetDeviceCaps Lib "gdi32" Alias "GetDeviceCaps" (ByVal hDC As Int32, ByVal nIndex As Int32) As Int32
+    Private Declare Function SendMessage Lib "USER32" Alias "SendMessageA" (ByVal hWnd As Int32, ByVal msg As Int32, ByVal wp As Int32, ByVal lp As Int32) As Int32
+    Private Declare Function CreateDC Lib "gdi32" Alias "CreateDCA" (ByVal lpDriverName As String, ByVal lpDeviceName As String, ByVal lpOutput As Int32, ByVal lpInitData As Int32) As Int32
     Private Declare Function DeleteDC Lib "gdi32" Alias "DeleteDC" (ByVal hdc As Int32) As Int32
 
 
@@ -47,7 +47,7 @@ Public Class RTF_CLS
     ''' version.
     ''' </summary>
     <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SendMessage")> _
-    Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Int32, ByVal wParam As Int32, ByVal IParam As IntPtr) As Int32
+    Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Int32, ByVal wParam As Int32, ByVal lParam As IntPtr) As Int32
     End Function
 
     Private Structure STRUCT_CHARRANGE
@@ -100,17 +100,17 @@ Public Class RTF_CLS
                 With .rc
                     ' PrintPageEventArgs bounds are in hundredths of an inch, but EM_FORMATRANGE
                     ' expects twips.
-                    .top = HundredthlnchToTwips(e.MarginBounds.Top)
-                    .bottom = HundredthlnchToTwips(e.MarginBounds.Bottom)
-                    .left = HundredthlnchToTwips(e.MarginBounds.Left)
-                    .right = HundredthlnchToTwips(e.MarginBounds.Right)
+                    .top = HundredthInchToTwips(e.MarginBounds.Top)
+                    .bottom = HundredthInchToTwips(e.MarginBounds.Bottom)
+                    .left = HundredthInchToTwips(e.MarginBounds.Left)
+                    .right = HundredthInchToTwips(e.MarginBounds.Right)
                 End With
 
                 With .rcPage
-                    .top = HundredthlnchToTwips(e.PageBounds.Top)
-                    .bottom = HundredthlnchToTwips(e.PageBounds.Bottom)
-                    .left = HundredthlnchToTwips(e.PageBounds.Left)
-                    .right = HundredthlnchToTwips(e.PageBounds.Right)
+                    .top = HundredthInchToTwips(e.PageBounds.Top)
+                    .bottom = HundredthInchToTwips(e.PageBounds.Bottom)
+                    .left = HundredthInchToTwips(e.PageBounds.Left)
+                    .right = HundredthInchToTwips(e.PageBounds.Right)
                 End With
 
                 ' Without a Graphics, both DC fields stay zero.
@@ -149,7 +149,7 @@ Public Class RTF_CLS
         End Try
     End Function
 
-    Private Function HundredthlnchToTwips(ByVal n As Int32) As Int32
+    Private Function HundredthInchToTwips(ByVal n As Int32) As Int32
 
         Try
             ' 1 inch is 1440 twips, so one hundredth is 14.4. For example, 850 (8.5 in) gives
@@ -296,7 +296,7 @@ Public Class RTF_CLS
             li_Width = pd.PrinterSettings.DefaultPageSettings.PaperSize.Width - (pd.PrinterSettings.DefaultPageSettings.Margins.Left + pd.PrinterSettings.DefaultPageSettings.Margins.Right)
 
             ' Set the width (convert it to twips first)
-            li_Width = HundredthlnchToTwips(li_Width)
+            li_Width = HundredthInchToTwips(li_Width)
 
             ' Tell EM_SETTARGETDEVICE the width of the DC to use
             Retval = SendMessage(RTF.Handle, EM_SETTARGETDEVICE, mPrint_DC, New IntPtr(li_Width))
