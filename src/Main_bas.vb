@@ -12,7 +12,7 @@ Module Main_bas
         Try
             Settings = New Settings_cls
             Tray = New Tray_bas
-            Tray.Create_try()
+            Tray.Create_tray()
             Tray.Anti_inkjet_dry.ShowBalloonTip(5000)
             Print_Due()
             Print_Timer = New System.Windows.Forms.Timer

@@ -4,7 +4,7 @@
 Friend Class Tray_bas
     Public WithEvents Anti_inkjet_dry As System.Windows.Forms.NotifyIcon
 
-    Public Sub Create_try()
+    Public Sub Create_tray()
         Try
             Me.Anti_inkjet_dry = New System.Windows.Forms.NotifyIcon
             Me.Anti_inkjet_dry.BalloonTipIcon = System.Windows.Forms.ToolTipIcon.Info

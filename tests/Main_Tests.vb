@@ -11,9 +11,9 @@ Public Class Main_Tests
     End Sub
 
     <Fact>
-    Public Sub Create_try_shows_the_icon_and_close_takes_it_away()
+    Public Sub Create_tray_shows_the_icon_and_close_takes_it_away()
         Dim Tray As New Tray_bas
-        Tray.Create_try()
+        Tray.Create_tray()
         Assert.True(Tray.Anti_inkjet_dry.Visible)
         Assert.Equal("Anti inkjet dry", Tray.Anti_inkjet_dry.Text)
         Assert.NotNull(Tray.Anti_inkjet_dry.Icon)
