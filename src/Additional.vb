@@ -154,17 +154,16 @@ Public Class RTF_CLS
         Try
             ' 1 inch is 1440 twips, so one hundredth is 14.4. For example, 850 (8.5 in) gives
             ' 12240.
-            Return System.Convert.ToInt32((n * 14.4))
+            Return System.Convert.ToInt32(n * 14.4)
         Catch
         End Try
     End Function
 
     Private Sub FormatRangeDone()
         Try
-            Dim wp As New IntPtr(0)
             ' A null lParam tells the control to drop the formatting data it cached during
             ' printing.
-            SendMessage(mRTF.Handle, EM_FORMATRANGE, 0, wp)
+            SendMessage(mRTF.Handle, EM_FORMATRANGE, 0, IntPtr.Zero)
         Catch
         End Try
     End Sub
@@ -273,7 +272,6 @@ Public Class RTF_CLS
         Try
 
             ' Required Dims for formatting
-            Dim Retval As Integer
             Dim mPrint_DC As Integer
             Dim li_Width As Integer
 
@@ -299,10 +297,10 @@ Public Class RTF_CLS
             li_Width = HundredthInchToTwips(li_Width)
 
             ' Tell EM_SETTARGETDEVICE the width of the DC to use
-            Retval = SendMessage(RTF.Handle, EM_SETTARGETDEVICE, mPrint_DC, New IntPtr(li_Width))
+            SendMessage(RTF.Handle, EM_SETTARGETDEVICE, mPrint_DC, New IntPtr(li_Width))
 
             ' Delete the print DC (no longer needed)
-            Retval = DeleteDC(mPrint_DC)
+            DeleteDC(mPrint_DC)
 
             ' Now the rich text box will word wrap at the same point it will
             ' print at.
@@ -326,7 +324,7 @@ End Class
 ''' </summary>
 Public Class Settings_cls
     Private XML As New XML_2010
-    Public Property [Intervall] As Integer
+    Public Property Intervall As Integer
         Get
             Dim tmp As String = XML.Read("Settings", "Intervall")
             ' A blank or non-numeric value falls back to the default of 14 days.
@@ -347,7 +345,7 @@ Public Class Settings_cls
     ''' <summary>
     ''' The value is stored and returned as a plain string, keyed by printer name.
     ''' </summary>
-    Public Property [LastPrintDate](ByVal Printername As String) As String
+    Public Property LastPrintDate(ByVal Printername As String) As String
         Get
             Return XML.Read("LastPrintDate", Printername)
         End Get
@@ -360,7 +358,7 @@ Public Class Settings_cls
     ''' <summary>
     ''' Only the values are used, not the keys. Printers that are no longer installed are left out.
     ''' </summary>
-    Public Property [Selected_Printers]() As List(Of String)
+    Public Property Selected_Printers() As List(Of String)
         Get
             Dim ret_li As New List(Of String)
             Dim Section_Key As String() = Nothing
@@ -390,7 +388,6 @@ Public Class Settings_cls
     End Property
 
     Private Function Verify_printer(ByVal Printername As String) As Boolean
-        Dim ret As Boolean = False
         Try
             For Each sPrinter As Object In Drawing.Printing.PrinterSettings.InstalledPrinters
                 ' The match ignores case and surrounding spaces. Any exception yields False.
@@ -401,6 +398,6 @@ Public Class Settings_cls
         Catch ex As Exception
 
         End Try
-        Return ret
+        Return False
     End Function
 End Class
